@@ -1088,6 +1088,12 @@ Public Class AppSkin
             Case "SharedMNURestore"
                 RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("MNURestore"))
                 Return
+            Case "bgDialogBodyMargin"
+                RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("DialogBodyMargin"))
+                Return
+            Case "mBottomMenuItemHeight"
+                RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("BottomMenuItemHeight"))
+                Return
             Case "SizeFactor"
                 ' A new factor changes every scaled size, so all caches are cleared and
                 ' ResetValues raises the events.
@@ -1096,8 +1102,8 @@ Public Class AppSkin
             ' These share their name with the property here. The branch body is empty: VB does not
             ' fall through, so control leaves the Select and reaches the RaiseEvent below, while
             ' Case Else returns first.
-            Case "DialogBodyMargin", "DialogBorderColour", "DialogBorderWidth", "DevExpressTheme",
-                 "UserPrompt1", "UserPrompt2", "UserPrompt3", "YourRefPrompt", "mBottomMenuItemHeight",
+            Case "DialogBorderColour", "DialogBorderWidth", "DevExpressTheme",
+                 "UserPrompt1", "UserPrompt2", "UserPrompt3", "YourRefPrompt",
                  "mnuOnImage", "mnuOffImage", "mnuResetImage", "mnuPrivilegesImage", "mnuSupervisorImage",
                  "GridSplitterColour", "GridSplitterDisabledSize", "GridSplitterEnabledSize", "EvlavelLogo85",
                  "bgRibbonBarVisible", "bgRibbonBackground", "bgRibbonBarShadowDepth", "bgRibbonBarOffset",
