@@ -1149,7 +1149,7 @@ Public Class DorreRen
         End Get
         Set(value As System.Windows.Visibility)
             mvIsSupervisor = value
-            RaiseEvent PropertyChanged("mvIsSupervisor")
+            RaiseEvent PropertyChanged("IsSupervisor")
         End Set
     End Property
 
@@ -1841,7 +1841,7 @@ Public Class DorreRen
                 Else
                     splOfcContentBottomBar_Visible = System.Windows.Visibility.Hidden
                 End If
-                BottomBarHeight = oDesignKey.GetValue("BottomBarHeight", "150")
+                BottomBarHeight = oDesignKey.GetValue("BottomBarHeight", "100")
 
                 ' This converts the "True" or "False" text from SetView back to a Boolean.
                 bOK = CBool(sResult)
