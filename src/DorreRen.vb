@@ -1340,8 +1340,6 @@ Public Class DorreRen
     ''' </summary>
     Private Shared Function SetStyle(ByVal sStyle As String) As Boolean
         Dim sCulture As String
-        Dim nCharSet As Integer
-        Dim oFonts As System.Drawing.Font
 
         ' The culture name is read once, so all images in one call come from the same culture even
         ' if the culture changes partway through.
@@ -1365,7 +1363,6 @@ Public Class DorreRen
         Select Case sStyle
             Case "Office 2013"
 
-                oFonts = System.Windows.Forms.Control.DefaultFont
                 DevExpressTheme = "Office2013LightGray"
                 FontFamily = "Segoe UI"
 
@@ -1478,7 +1475,6 @@ Public Class DorreRen
 
             Case "Office 2010"
 
-                oFonts = System.Windows.Forms.Control.DefaultFont
                 DevExpressTheme = "Office2010Blue"
                 FontFamily = "Segoe UI"
 
@@ -1587,7 +1583,6 @@ Public Class DorreRen
                 CurrentSkin = "Office 2007"
                 FontFamily = "Trebuchet MS"
 
-                oFonts = System.Windows.Forms.Control.DefaultFont
                 FontFamily = "Trebuchet MS"
 
                 DefaultFontSize = 13
