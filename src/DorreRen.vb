@@ -1785,7 +1785,6 @@ Public Class DorreRen
         Dim oDesignKey As Microsoft.Win32.RegistryKey = RegCode.GetDesignRegistryKey()
         Dim sDesignStyle As String
         Dim sDesignView As String
-        Dim sResult As String
 
         ' GetEntryAssembly returns Nothing when the process has no managed entry point. In that
         ' case the fixed default look is used.
@@ -1798,9 +1797,7 @@ Public Class DorreRen
                 sDesignStyle = oDesignKey.GetValue("DesignStyle", "Office 2013")
                 sDesignView = oDesignKey.GetValue("DesignView", "Logon")
 
-                ' SetView returns a Boolean, which is stored as the string "True" or "False" and
-                ' converted back below.
-                sResult = SetView(sDesignStyle, sDesignView)
+                bOK = SetView(sDesignStyle, sDesignView)
 
                 ' These overrides must come after SetView, which has just reset every area to
                 ' Visible. They win even over the Logon and Admin layouts. For example, Logon with
@@ -1837,9 +1834,6 @@ Public Class DorreRen
                     splOfcContentBottomBar_Visible = System.Windows.Visibility.Hidden
                 End If
                 BottomBarHeight = oDesignKey.GetValue("BottomBarHeight", "100")
-
-                ' This converts the "True" or "False" text from SetView back to a Boolean.
-                bOK = CBool(sResult)
             Else
                 bOK = SetView("Office 2013", "Logon")
             End If
