@@ -2140,14 +2140,12 @@ Public Class DorreRen
     ''' An empty CurrentView gives Collapsed for every name, and otherwise only an exact match gives
     ''' Visible.
     ''' </summary>
-    Private Shared Function IsThisView(ByVal sView As Object) As Visibility
+    Private Shared Function IsThisView(ByVal sView As String) As Visibility
         Dim vResult As Visibility
 
         If String.IsNullOrEmpty(CurrentView) Then
             vResult = Visibility.Collapsed
         Else
-            ' sView is an Object, so this is a late-bound comparison of the string with whatever
-            ' value is passed in.
             If CurrentView = sView Then
                 vResult = Visibility.Visible
             Else
